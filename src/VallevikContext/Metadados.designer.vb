@@ -7,7 +7,6 @@ Imports System.ComponentModel.DataAnnotations
 
 Namespace VallevikContext
 
-    <MetadataType(GetType(Servico_Metadata))> _
     Partial Class Servico
     End Class
 
@@ -122,7 +121,6 @@ Namespace VallevikContext
         End Property
     End Class
 
-    <MetadataType(GetType(TelefonesUsuario_Metadata))> _
     Partial Class TelefonesUsuario
     End Class
 
@@ -238,7 +236,6 @@ Namespace VallevikContext
         End Property
     End Class
 
-    <MetadataType(GetType(UsuarioEmail_Metadata))> _
     Partial Class UsuarioEmail
     End Class
 
@@ -333,7 +330,6 @@ Namespace VallevikContext
         End Property
     End Class
 
-    <MetadataType(GetType(UsuarioManutencao_Metadata))> _
     Partial Class UsuarioManutencao
     End Class
 
@@ -410,7 +406,6 @@ Namespace VallevikContext
         End Property
     End Class
 
-    <MetadataType(GetType(Usuario_Metadata))> _
     Partial Class Usuario
     End Class
 

@@ -4,7 +4,6 @@ Imports System.ComponentModel.DataAnnotations
 Imports Catalyst.ComponentModel.DataAnnotations
 
 Namespace VallevikContext
-<MetadataType(GetType(PedidoIten_Metadata))>  _
 Partial Public Class PedidoIten
 End Class
 

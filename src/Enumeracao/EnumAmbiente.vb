@@ -1,6 +1,0 @@
-Namespace Enumeracao
-Public Enum EnumAmbiente
-    AmbienteDesenvolvimento = 1
-    AmbienteProducao = 2
-End Enum
-End Namespace
