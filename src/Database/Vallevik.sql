@@ -380,3 +380,182 @@ INSERT INTO `TiposServico` (`CodTipoServico`, `NomeTipoServico`, `DataInclusao`,
     (1, 'Período', NOW(6), NOW(6)), (2, 'Crédito', NOW(6), NOW(6));
 INSERT INTO `TiposUsuario` (`CodTipoUsuario`, `NomeTipoUsuario`) VALUES
     (1, 'Pessoa Física'), (2, 'Pessoa Jurídica');
+
+-- Stored procedures of VallevikDataContext. Their parameters carry the names of its
+-- ParameterAttributes; inside the bodies column names are qualified, since an unqualified name
+-- is the parameter. Rows come from typed variables or a temporary table, so that each result
+-- column has exactly the type its result class declares.
+DELIMITER //
+
+-- The user's balance over the services contracted in paid orders (2 Pago) through active items:
+-- the credits left on credit plans (2 Credito) and the whole days left on the period plans
+-- (1 Periodo) that have not ended.
+CREATE PROCEDURE `procSaldoPorUsuario`(IN `CodUsuario` INT)
+BEGIN
+    DECLARE vPeriodo SMALLINT;
+    DECLARE vCreditos SMALLINT;
+    SELECT COALESCE(SUM(CASE WHEN s.CodTipoServico = 2 THEN sc.QtdCreditosContratados - sc.QtdCreditosUtilizados END), 0),
+           COALESCE(DATEDIFF(MAX(CASE WHEN s.CodTipoServico = 1 AND sc.DataFimPeriodo >= NOW() THEN sc.DataFimPeriodo END), CURDATE()), 0)
+      INTO vCreditos, vPeriodo
+      FROM Pedidos p
+      JOIN PedidoItens i ON i.CodPedido = p.CodPedido
+      JOIN Servicos s ON s.CodServico = i.CodServico
+      JOIN ServicoContratado sc ON sc.CodPedidoItem = i.CodPedidoItem
+     WHERE p.CodUsuario = CodUsuario AND p.CodSituacaoPedido = 2 AND i.IndAtivo = 1;
+    SELECT vPeriodo AS Periodo, 'Dia(s)' AS Intervalo, vCreditos AS Creditos;
+END //
+
+-- The user's current order: the pending one (1 Pendente) with the highest code.
+CREATE PROCEDURE `procObterPedidoAtual`(IN `CodUsuario` INT)
+BEGIN
+    SELECT p.CodPedido, p.CodUsuario, p.CodSituacaoPedido, p.Valor, p.DataInclusao, p.DataAlteracao
+      FROM Pedidos p
+     WHERE p.CodUsuario = CodUsuario AND p.CodSituacaoPedido = 1
+     ORDER BY p.CodPedido DESC
+     LIMIT 1;
+END //
+
+-- A page of the user's e-mails, one row per e-mail and direction (1 Enviado, 2 Recebido).
+CREATE PROCEDURE `procBuscarEmail`(IN `CodUsuario` INT, IN `Enviado` TINYINT(1), IN `Recebido` TINYINT(1),
+    IN `Remetente` VARCHAR(255), IN `Destinatario` VARCHAR(255), IN `Assunto` VARCHAR(255),
+    IN `ComAnexo` TINYINT(1), IN `SemAnexo` TINYINT(1), IN `Entregue` TINYINT(1), IN `Conteudo` TINYINT(1),
+    IN `Anexo` TINYINT(1), IN `DataInicial` DATETIME, IN `DataFinal` DATETIME, IN `PageNumber` INT,
+    IN `PageSize` INT, INOUT `Registros` INT)
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS tmpBuscarEmail;
+    CREATE TEMPORARY TABLE tmpBuscarEmail (Linha INT, CodEmail INT, CodUsuario INT, DataEnvio DATETIME,
+        RemetenteNome VARCHAR(255), RemetenteEmail VARCHAR(255), DestinatarioNome VARCHAR(255),
+        DestinatarioEmail VARCHAR(255), Assunto VARCHAR(255), Destinatarios TINYINT UNSIGNED,
+        Anexos TINYINT UNSIGNED, Entregue TINYINT(1), AnexoLido TINYINT(1), ConteudoLido TINYINT(1),
+        Direcao TINYINT UNSIGNED);
+    INSERT INTO tmpBuscarEmail
+    SELECT ROW_NUMBER() OVER (ORDER BY b.DataEnvio DESC, b.CodEmail DESC, b.Direcao), b.*
+      FROM (
+        SELECT e.CodEmail, e.CodUsuario, e.DataEnvio, e.NomeRemetente AS RemetenteNome,
+               e.EmailRemetente AS RemetenteEmail, d.NomeDestinatario AS DestinatarioNome,
+               de.EnderecoEmail AS DestinatarioEmail, e.Assunto,
+               (SELECT COUNT(*) FROM EmailDestinatarios t WHERE t.CodEmail = e.CodEmail) AS Destinatarios,
+               (SELECT COUNT(*) FROM EmailAnexos a WHERE a.CodEmail = e.CodEmail) AS Anexos,
+               COALESCE((SELECT MIN(COALESCE(t.indRecebimento, 0)) FROM EmailDestinatarios t WHERE t.CodEmail = e.CodEmail), 0) AS Entregue,
+               COALESCE((SELECT MIN(COALESCE(t.IndLeituraAnexos, 0)) FROM EmailDestinatarios t WHERE t.CodEmail = e.CodEmail), 0) AS AnexoLido,
+               COALESCE((SELECT MIN(COALESCE(t.IndLeituraConteudo, 0)) FROM EmailDestinatarios t WHERE t.CodEmail = e.CodEmail), 0) AS ConteudoLido,
+               1 AS Direcao
+          FROM Emails e
+          LEFT JOIN EmailDestinatarios d ON d.CodEmailDestinat =
+               (SELECT MIN(t.CodEmailDestinat) FROM EmailDestinatarios t WHERE t.CodEmail = e.CodEmail)
+          LEFT JOIN DestinatarioEndEmail de ON de.CodDestinatEndEmail = d.CodDestinatEndEmail
+         WHERE e.CodUsuario = CodUsuario
+        UNION ALL
+        SELECT e.CodEmail, e.CodUsuario, e.DataEnvio, e.NomeRemetente, e.EmailRemetente,
+               d.NomeDestinatario, de.EnderecoEmail, e.Assunto,
+               (SELECT COUNT(*) FROM EmailDestinatarios t WHERE t.CodEmail = e.CodEmail),
+               (SELECT COUNT(*) FROM EmailAnexos a WHERE a.CodEmail = e.CodEmail),
+               COALESCE(d.indRecebimento, 0), COALESCE(d.IndLeituraAnexos, 0), COALESCE(d.IndLeituraConteudo, 0),
+               2
+          FROM Emails e
+          JOIN EmailDestinatarios d ON d.CodEmailDestinat =
+               (SELECT MIN(t.CodEmailDestinat) FROM EmailDestinatarios t WHERE t.CodEmail = e.CodEmail AND t.CodUsuario = CodUsuario)
+          JOIN DestinatarioEndEmail de ON de.CodDestinatEndEmail = d.CodDestinatEndEmail
+      ) b
+     WHERE (NOT (Enviado <=> 1 OR Recebido <=> 1) OR (b.Direcao = 1 AND Enviado <=> 1) OR (b.Direcao = 2 AND Recebido <=> 1))
+       AND (COALESCE(Remetente, '') = '' OR LOCATE(Remetente, b.RemetenteNome) > 0 OR LOCATE(Remetente, b.RemetenteEmail) > 0)
+       AND (COALESCE(Destinatario, '') = '' OR EXISTS (SELECT 1 FROM EmailDestinatarios t
+                JOIN DestinatarioEndEmail te ON te.CodDestinatEndEmail = t.CodDestinatEndEmail
+               WHERE t.CodEmail = b.CodEmail AND (LOCATE(Destinatario, t.NomeDestinatario) > 0 OR LOCATE(Destinatario, te.EnderecoEmail) > 0)))
+       AND (COALESCE(Assunto, '') = '' OR LOCATE(Assunto, b.Assunto) > 0)
+       AND (NOT (ComAnexo <=> 1 OR SemAnexo <=> 1) OR (ComAnexo <=> 1 AND b.Anexos > 0) OR (SemAnexo <=> 1 AND b.Anexos = 0))
+       AND (NOT Entregue <=> 1 OR b.Entregue = 1)
+       AND (NOT Conteudo <=> 1 OR b.ConteudoLido = 1)
+       AND (NOT Anexo <=> 1 OR b.AnexoLido = 1)
+       AND (DataInicial IS NULL OR b.DataEnvio >= DataInicial)
+       AND (DataFinal IS NULL OR b.DataEnvio <= DataFinal);
+    SELECT COUNT(*) INTO Registros FROM tmpBuscarEmail;
+    SELECT * FROM tmpBuscarEmail
+     WHERE PageNumber IS NULL OR PageSize IS NULL
+        OR Linha BETWEEN (PageNumber - 1) * PageSize + 1 AND PageNumber * PageSize
+     ORDER BY Linha;
+END //
+
+-- The same search with one row per recipient: every recipient of a sent e-mail, the user's own
+-- row of a received one. Pendente = 1 keeps the recipients that have not received it.
+CREATE PROCEDURE `procBuscarEmailDestinatarioIndividual`(IN `CodUsuario` INT, IN `Enviado` TINYINT(1),
+    IN `Recebido` TINYINT(1), IN `Remetente` VARCHAR(255), IN `Destinatario` VARCHAR(255),
+    IN `Assunto` VARCHAR(255), IN `ComAnexo` TINYINT(1), IN `SemAnexo` TINYINT(1), IN `Entregue` TINYINT(1),
+    IN `Pendente` TINYINT(1), IN `Conteudo` TINYINT(1), IN `Anexo` TINYINT(1), IN `DataInicial` DATETIME,
+    IN `DataFinal` DATETIME, IN `PageNumber` INT, IN `PageSize` INT, INOUT `Registros` INT)
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS tmpBuscarEmailDestinatario;
+    CREATE TEMPORARY TABLE tmpBuscarEmailDestinatario (Linha INT, CodEmail BIGINT, CodUsuario INT,
+        DataEnvio DATETIME, RemetenteNome VARCHAR(255), RemetenteEmail VARCHAR(255),
+        DestinatarioNome VARCHAR(255), DestinatarioEmail VARCHAR(255), Assunto VARCHAR(255),
+        Destinatarios TINYINT UNSIGNED, Anexos TINYINT UNSIGNED, Entregue TINYINT(1), AnexoLido TINYINT(1),
+        ConteudoLido TINYINT(1), Direcao TINYINT UNSIGNED);
+    INSERT INTO tmpBuscarEmailDestinatario
+    SELECT ROW_NUMBER() OVER (ORDER BY b.DataEnvio DESC, b.CodEmail DESC, b.Direcao, b.CodEmailDestinat),
+           b.CodEmail, b.CodUsuario, b.DataEnvio, b.RemetenteNome, b.RemetenteEmail, b.DestinatarioNome,
+           b.DestinatarioEmail, b.Assunto, b.Destinatarios, b.Anexos, b.Entregue, b.AnexoLido, b.ConteudoLido, b.Direcao
+      FROM (
+        SELECT e.CodEmail, e.CodUsuario, e.DataEnvio, e.NomeRemetente AS RemetenteNome,
+               e.EmailRemetente AS RemetenteEmail, d.NomeDestinatario AS DestinatarioNome,
+               de.EnderecoEmail AS DestinatarioEmail, e.Assunto,
+               (SELECT COUNT(*) FROM EmailDestinatarios t WHERE t.CodEmail = e.CodEmail) AS Destinatarios,
+               (SELECT COUNT(*) FROM EmailAnexos a WHERE a.CodEmail = e.CodEmail) AS Anexos,
+               COALESCE(d.indRecebimento, 0) AS Entregue, COALESCE(d.IndLeituraAnexos, 0) AS AnexoLido,
+               COALESCE(d.IndLeituraConteudo, 0) AS ConteudoLido,
+               1 AS Direcao, d.CodEmailDestinat
+          FROM Emails e
+          JOIN EmailDestinatarios d ON d.CodEmail = e.CodEmail
+          JOIN DestinatarioEndEmail de ON de.CodDestinatEndEmail = d.CodDestinatEndEmail
+         WHERE e.CodUsuario = CodUsuario
+        UNION ALL
+        SELECT e.CodEmail, e.CodUsuario, e.DataEnvio, e.NomeRemetente, e.EmailRemetente,
+               d.NomeDestinatario, de.EnderecoEmail, e.Assunto,
+               (SELECT COUNT(*) FROM EmailDestinatarios t WHERE t.CodEmail = e.CodEmail),
+               (SELECT COUNT(*) FROM EmailAnexos a WHERE a.CodEmail = e.CodEmail),
+               COALESCE(d.indRecebimento, 0), COALESCE(d.IndLeituraAnexos, 0), COALESCE(d.IndLeituraConteudo, 0),
+               2, d.CodEmailDestinat
+          FROM Emails e
+          JOIN EmailDestinatarios d ON d.CodEmail = e.CodEmail AND d.CodUsuario = CodUsuario
+          JOIN DestinatarioEndEmail de ON de.CodDestinatEndEmail = d.CodDestinatEndEmail
+      ) b
+     WHERE (NOT (Enviado <=> 1 OR Recebido <=> 1) OR (b.Direcao = 1 AND Enviado <=> 1) OR (b.Direcao = 2 AND Recebido <=> 1))
+       AND (COALESCE(Remetente, '') = '' OR LOCATE(Remetente, b.RemetenteNome) > 0 OR LOCATE(Remetente, b.RemetenteEmail) > 0)
+       AND (COALESCE(Destinatario, '') = '' OR LOCATE(Destinatario, b.DestinatarioNome) > 0 OR LOCATE(Destinatario, b.DestinatarioEmail) > 0)
+       AND (COALESCE(Assunto, '') = '' OR LOCATE(Assunto, b.Assunto) > 0)
+       AND (NOT (ComAnexo <=> 1 OR SemAnexo <=> 1) OR (ComAnexo <=> 1 AND b.Anexos > 0) OR (SemAnexo <=> 1 AND b.Anexos = 0))
+       AND (NOT Entregue <=> 1 OR b.Entregue = 1)
+       AND (NOT Pendente <=> 1 OR b.Entregue = 0)
+       AND (NOT Conteudo <=> 1 OR b.ConteudoLido = 1)
+       AND (NOT Anexo <=> 1 OR b.AnexoLido = 1)
+       AND (DataInicial IS NULL OR b.DataEnvio >= DataInicial)
+       AND (DataFinal IS NULL OR b.DataEnvio <= DataFinal);
+    SELECT COUNT(*) INTO Registros FROM tmpBuscarEmailDestinatario;
+    SELECT * FROM tmpBuscarEmailDestinatario
+     WHERE PageNumber IS NULL OR PageSize IS NULL
+        OR Linha BETWEEN (PageNumber - 1) * PageSize + 1 AND PageNumber * PageSize
+     ORDER BY Linha;
+END //
+
+-- The maintenance resources that Permissao grants to an active maintenance user, by name: by the
+-- user's code, and by the user's e-mail address.
+CREATE PROCEDURE `procBuscarRecursosDisponiveis`(IN `CodUsuario` INT)
+BEGIN
+    SELECT m.CodManutencao, m.NomeManutencao, m.UrlManutencao
+      FROM Manutencao m
+      JOIN Permissao pe ON pe.CodManutencao = m.CodManutencao
+      JOIN UsuarioManutencao u ON u.CodUsuarioManutencao = pe.CodUsuarioManutencao
+     WHERE u.CodUsuarioManutencao = CodUsuario AND u.IndAtivo = 1
+     ORDER BY m.NomeManutencao;
+END //
+
+CREATE PROCEDURE `procListarRecursosPorUsuario`(IN `EmailUsuario` VARCHAR(50))
+BEGIN
+    SELECT m.CodManutencao, m.NomeManutencao, m.UrlManutencao
+      FROM Manutencao m
+      JOIN Permissao pe ON pe.CodManutencao = m.CodManutencao
+      JOIN UsuarioManutencao u ON u.CodUsuarioManutencao = pe.CodUsuarioManutencao
+     WHERE u.EmailUsuario = EmailUsuario AND u.IndAtivo = 1
+     ORDER BY m.NomeManutencao;
+END //
+
+DELIMITER ;
