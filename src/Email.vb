@@ -166,6 +166,10 @@ Public Class Email
                 End If
             Next
 
+            If Not (Me.ReplyTo = "") Then
+                objMail.ReplyTo = New System.Net.Mail.MailAddress(Me.ReplyTo)
+            End If
+
             objMail.From = New System.Net.Mail.MailAddress(Me.From, If(Me.FromName = "", Me.From, Me.FromName))
             objMail.Subject = Me.Subject
             objMail.Body = Me.Body
