@@ -191,6 +191,8 @@ Public Class Email
         Catch ex As Exception
             objLog.Error("Email (SendMail): " & ex.Message & ex.StackTrace)
             Return False
+        Finally
+            objMail.Dispose()
         End Try
     End Function
 

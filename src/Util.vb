@@ -42,12 +42,11 @@ Public Class Util
     Public Shared Function ConverterDataCulture(ByVal pData As String, ByVal pCulture As String) As Nullable(Of Date)
         Dim culture As New System.Globalization.CultureInfo(pCulture)
         Dim dataConvertida As Date
-        ' Null or empty text gives Nothing. Text that fails to parse gives Date.MinValue,
-        ' because the TryParse result is not checked.
+        ' Null or empty text, or text that fails to parse, gives Nothing.
         If pData Is Nothing OrElse String.Empty = pData Then
             Return Nothing
         Else
-            Date.TryParse(pData, culture, Globalization.DateTimeStyles.None, dataConvertida)
+            If Not Date.TryParse(pData, culture, Globalization.DateTimeStyles.None, dataConvertida) Then Return Nothing
             Return dataConvertida
         End If
 
@@ -70,13 +69,14 @@ Public Class Util
 
         Dim log As log4net.ILog = log4net.LogManager.GetLogger("LogInFile")
         Try
-            ' True makes the reader detect the encoding from a byte-order mark. Any error is
-            ' only logged, so an empty result may mean an empty file or a failed read.
+            ' True makes the reader detect the encoding from a byte-order mark. An error is
+            ' logged and gives Nothing, so it is not taken for an empty file.
             Using sr As StreamReader = New StreamReader(fileWithPath, True)
                 msgResult = sr.ReadToEnd()
             End Using
         Catch ex As Exception
             log.Error("ReadFileContent (VELDAREN.Util): " + ex.Message)
+            msgResult = Nothing
         End Try
         Return msgResult
 

@@ -39,7 +39,7 @@ Public Class UtilTests
     Public Sub ConverterDataCulture_FromText()
         Assert.Equal(New Date(2010, 12, 25), Util.ConverterDataCulture("25/12/2010", "pt-BR").Value)
         Assert.Null(Util.ConverterDataCulture("", "pt-BR"))
-        Assert.Equal(Date.MinValue, Util.ConverterDataCulture("não é data", "pt-BR").Value)
+        Assert.Null(Util.ConverterDataCulture("não é data", "pt-BR"))
     End Sub
 
     <Fact>
@@ -61,10 +61,10 @@ Public Class UtilTests
     End Sub
 
     <Fact>
-    Public Sub ReadFileContent_MissingFile_GivesEmptyAndLogsError()
+    Public Sub ReadFileContent_MissingFile_GivesNothingAndLogsError()
         LogTestes.Configurar()
         Dim arquivo As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".txt")
-        Assert.Equal("", Util.ReadFileContent(arquivo))
+        Assert.Null(Util.ReadFileContent(arquivo))
         Assert.Contains("ReadFileContent (VELDAREN.Util)", LogTestes.LerLog())
     End Sub
 
