@@ -29,7 +29,7 @@ Namespace VallevikContext
         
         Private _CPFPortador As String
         
-        Private _NumeroCartao As System.Nullable(Of Integer)
+        Private _NumeroCartao As String
         
         Private _CodSeguranca As System.Nullable(Of Integer)
         
@@ -66,7 +66,7 @@ Namespace VallevikContext
     End Sub
     Partial Private Sub OnCPFPortadorChanged()
     End Sub
-    Partial Private Sub OnNumeroCartaoChanging(ByVal value As System.Nullable(Of Integer))
+    Partial Private Sub OnNumeroCartaoChanging(ByVal value As String)
     End Sub
     Partial Private Sub OnNumeroCartaoChanged()
     End Sub
@@ -167,13 +167,13 @@ Namespace VallevikContext
 			End Set
 		End Property
 		
-		<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_NumeroCartao", DbType:="Int")>  _
-		Public Property NumeroCartao() As System.Nullable(Of Integer)
+		<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_NumeroCartao", DbType:="VarChar(19)")>  _
+		Public Property NumeroCartao() As String
 			Get
 				Return Me._NumeroCartao
 			End Get
 			Set
-				If (Me._NumeroCartao.Equals(value) = false) Then
+				If (String.Equals(Me._NumeroCartao, value) = false) Then
 					Me.OnNumeroCartaoChanging(value)
 					Me.SendPropertyChanging
 					Me._NumeroCartao = value
@@ -183,7 +183,9 @@ Namespace VallevikContext
 			End Set
 		End Property
 		
-		<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_CodSeguranca", DbType:="Int")>  _
+		''' <summary>
+		''' Held only while the payment is authorized: a card security code is never stored.
+		''' </summary>
 		Public Property CodSeguranca() As System.Nullable(Of Integer)
 			Get
 				Return Me._CodSeguranca

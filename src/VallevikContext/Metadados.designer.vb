@@ -350,7 +350,7 @@ Namespace VallevikContext
             End Set
         End Property
 
-        <RegularExpression("^\w[a-zA-Z ]{0,150}$", ErrorMessage:="O Nome deve possuir no máximo 150 caracteres.")> _
+        <RegularExpression("^\w[\p{L} '-]{0,149}$", ErrorMessage:="O Nome deve possuir no máximo 150 caracteres, entre letras, espaços, hífens e apóstrofos.")> _
         <Catalyst.ComponentModel.DataAnnotations.Filter(FilterMode:=(Catalyst.ComponentModel.DataAnnotations.FilterControlMode.ContainsMode))> _
         <DisplayName("Nome")> _
         Public Property NomeUsuario() As String

@@ -1,3 +1,4 @@
+Imports System.ComponentModel.DataAnnotations
 Imports System.Data.Linq
 Imports Xunit
 Imports VELDAREN.VallevikContext
@@ -55,7 +56,7 @@ Public Class VallevikDataContextTests
             item.ServicoContratado = New ServicoContratado With {.QtdCreditosContratados = 10, .QtdCreditosUtilizados = 3, .DataInclusao = Date.Now, .DataAlteracao = Date.Now}
             Dim pagamento As New PedidoPagamento With {.Pedido = item.Pedido, .SituacaoPagamento = situacao, .TiposPagamento = tipo, .Valor = 49.9D, .DataInclusao = Date.Now, .DataAlteracao = Date.Now}
             pagamento.DetalheCartao = New DetalheCartao With {.BandeirasCartao = bandeira, .NomePortador = "JOAO LIMA", .CPFPortador = "12345678901",
-                .NumeroCartao = 41111111, .CodSeguranca = 123, .DataValidade = New Date(2030, 12, 31), .DataInclusao = Date.Now, .DataAlteracao = Date.Now}
+                .NumeroCartao = "4111111111111111", .CodSeguranca = 123, .DataValidade = New Date(2030, 12, 31), .DataInclusao = Date.Now, .DataAlteracao = Date.Now}
             db.Usuarios.InsertOnSubmit(usuario)
             db.SubmitChanges()
         End Using
@@ -72,7 +73,8 @@ Public Class VallevikDataContextTests
             Assert.Equal("Aprovado", pagamento.SituacaoPagamento.DescSituacaoPagto)
             Assert.Equal("Cartão", pagamento.TiposPagamento.NomeTipoPagto)
             Assert.Equal("Visa", pagamento.DetalheCartao.BandeirasCartao.NomeBandeiraCartao)
-            Assert.Equal(41111111, pagamento.DetalheCartao.NumeroCartao)
+            Assert.Equal("4111111111111111", pagamento.DetalheCartao.NumeroCartao)
+            Assert.Null(pagamento.DetalheCartao.CodSeguranca)
         End Using
     End Sub
 
@@ -114,12 +116,16 @@ Public Class VallevikDataContextTests
 
     <Fact>
     Public Sub MaintenanceUsersParametersAndCompanies_AreStoredAndReadBack()
-        Dim admin As New UsuarioManutencao With {.NomeUsuario = "Admin", .EmailUsuario = Banco.Unico("adm", 12) & "@example.com", .Senha = Crypto.Encrypt("admin"), .IndAtivo = True}
+        Dim admin As New UsuarioManutencao With {.NomeUsuario = "Conceição D'Ávila-Souza", .EmailUsuario = Banco.Unico("adm", 12) & "@example.com", .Senha = Crypto.Encrypt("admin"), .IndAtivo = True}
         admin.Permissaos.Add(New Permissao With {.Manutencao = New Manutencao With {.NomeManutencao = "Usuários", .UrlManutencao = "~/Admin/Usuarios.aspx"}})
         Dim parametro As New Parametro With {.NomeParametro = "DiasValidade", .ValorParametro = "30", .DataInclusao = Date.Now, .DataAlteracao = Date.Now}
         Dim empresa As Usuario = Banco.NovoUsuario("Empresa")
         empresa.CodTipoUsuario = Enumeracao.EnumTipoPessoa.PessoaJuridica
         empresa.UsuarioPJ = New UsuarioPJ With {.RazaoSocial = "Empresa Ltda", .CNPJ = "12345678000199", .IndIsencaoInscEstl = True, .DataInclusao = Date.Now, .DataAlteracao = Date.Now}
+        Dim metadados As Type = CType(Attribute.GetCustomAttribute(GetType(UsuarioManutencao), GetType(MetadataTypeAttribute)), MetadataTypeAttribute).MetadataClassType
+        Dim regraNome As RegularExpressionAttribute = CType(Attribute.GetCustomAttribute(metadados.GetProperty("NomeUsuario"), GetType(RegularExpressionAttribute)), RegularExpressionAttribute)
+        Assert.True(regraNome.IsValid(admin.NomeUsuario))
+        Assert.False(regraNome.IsValid(New String("a"c, 151)))
         Using db As VallevikDataContext = Banco.NovoContexto()
             db.UsuarioManutencaos.InsertOnSubmit(admin)
             db.Parametros.InsertOnSubmit(parametro)
