@@ -67,7 +67,7 @@ Public Class Crypto
     ''' <summary>
     ''' Criptografa uma string
     ''' </summary>
-    Private Shared Function Encrypt(ByVal plainText As String, ByVal passPhrase As String, ByVal saltValue As String, ByVal hashAlgorithm As String, ByVal passwordIteractions As Integer, ByVal initVector As String, ByVal keySize As Integer) As String
+    Private Shared Function Encrypt(ByVal plainText As String, ByVal passPhrase As String, ByVal saltValue As String, ByVal hashAlgorithm As String, ByVal passwordIterations As Integer, ByVal initVector As String, ByVal keySize As Integer) As String
 
         Dim initVectorBytes As Byte() : initVectorBytes = Encoding.ASCII.GetBytes(initVector)
         Dim saltValueBytes As Byte() : saltValueBytes = Encoding.ASCII.GetBytes(saltValue)
